@@ -1,0 +1,55 @@
+using System;
+using System.IO;
+using System.Runtime.CompilerServices;
+using System.Xml;
+using System.Xml.Serialization;
+using Microsoft.VisualBasic.CompilerServices;
+namespace WindowCloser
+{
+	public class Settings
+	{
+		public int ListVersion;
+		public string[] TitleNameList;
+		public string[] ProcessNameList;
+
+		public Settings()
+		{
+			TitleNameList = new string[0];
+			ProcessNameList = new string[0];
+			ListVersion = 1;
+		}
+
+		public void SettingWrite()
+		{
+			XmlSerializer serializer = new XmlSerializer(typeof(Settings));
+
+			FileStream binWriter = new FileStream("list.xml", FileMode.Create);
+			serializer.Serialize(binWriter, this);
+			binWriter.Close();
+		}
+
+		public Settings SettingRead()
+		{
+			Settings functionReturnValue;
+
+			XmlSerializer serializer = new XmlSerializer(typeof(Settings));
+
+			functionReturnValue = new Settings();
+
+			try
+			{
+				FileStream binReader = new FileStream("list.xml", FileMode.Open);
+				XmlReader xmlReader = XmlReader.Create(binReader, new XmlReaderSettings { DtdProcessing = DtdProcessing.Prohibit, XmlResolver = null });
+				functionReturnValue = (Settings)serializer.Deserialize(xmlReader);
+				binReader.Close();
+			}
+			catch (Exception ex)
+			{
+				ProjectData.SetProjectError(ex);
+				ProjectData.ClearProjectError();
+			}
+
+			return functionReturnValue;
+        }
+	}
+}
