@@ -132,6 +132,23 @@ Public Class frmList
         '終了前の処理
         SettingSave()
     End Sub
+    ''' <summary>
+    ''' Writes both pattern lists and the window size to list.xml as version 2, the version that
+    ''' kiru reads as regular expressions and whose process list it uses.
+    ''' </summary>
+    Private Sub SettingSave()
+        Dim objSetting As New Settings
+        Dim strTitleItems(lstProcessSearchList.Items.Count - 1) As String
+        Dim strTaskItems(lstTaskSearchList.Items.Count - 1) As String
+
+        lstProcessSearchList.Items.CopyTo(strTitleItems, 0)
+        lstTaskSearchList.Items.CopyTo(strTaskItems, 0)
+        objSetting.TitleNameList = strTitleItems
+        objSetting.ProcessNameList = strTaskItems
+        objSetting.WindowSize = New Point(Me.Width, Me.Height)
+        objSetting.ListVersion = 2
+        objSetting.SettingWrite()
+    End Sub
 
     Private Sub frmList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim VerStr As String = My.Application.Info.Version.ToString

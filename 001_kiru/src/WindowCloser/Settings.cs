@@ -11,12 +11,15 @@ namespace WindowCloser
 		public int ListVersion;
 		public string[] TitleNameList;
 		public string[] ProcessNameList;
+		public System.Drawing.Point WindowSize;
 
 		public Settings()
 		{
 			TitleNameList = new string[0];
 			ProcessNameList = new string[0];
 			ListVersion = 1;
+			// frmList's designed outer size: its 607 x 442 client area with the frame and the menu bar.
+			WindowSize = new System.Drawing.Point(615, 488);
 		}
 
 		public void SettingWrite()
