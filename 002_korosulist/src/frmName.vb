@@ -1,0 +1,3 @@
+Public Class frmName
+
+End Class
