@@ -53,7 +53,7 @@ namespace WindowCloser
 		private static extern int IsWindowVisible(IntPtr hWnd);
 
 		[DllImport("user32", EntryPoint = "FindWindowA", CharSet = System.Runtime.InteropServices.CharSet.Ansi, SetLastError = true, ExactSpelling = true)]
-		private static extern IntPtr FindWindow(string lpClassName, [MarshalAs(UnmanagedType.VBByRefStr)] ref string lpWindowName);
+		private static extern IntPtr FindWindow(string lpClassName, string lpWindowName);
 
 		[DllImport("user32", EntryPoint = "PostMessageA", CharSet = System.Runtime.InteropServices.CharSet.Ansi, SetLastError = true, ExactSpelling = true)]
 		private static extern IntPtr PostMessage(IntPtr hWnd, IntPtr wMsg, IntPtr wParam, IntPtr lParam);
@@ -101,7 +101,7 @@ namespace WindowCloser
 			string strClassName = null;
 			string strWindowName = Conversions.ToString(strWinName);
 
-			hWndChild = FindWindow(strClassName, ref strWindowName);
+			hWndChild = FindWindow(strClassName, strWindowName);
 			if (hWndChild == (IntPtr)0)
 				return;
 
