@@ -28,24 +28,20 @@ namespace kiru.Tests
 			Directory.Delete(dir, true);
 		}
 
-		private Process Start(string file, string arguments)
+		private Process Start(string file, string arguments, bool redirect = false)
 		{
-			Process p = Process.Start(new ProcessStartInfo(file, arguments) { UseShellExecute = false, WorkingDirectory = dir });
+			Process p = Process.Start(new ProcessStartInfo(file, arguments) { UseShellExecute = false, WorkingDirectory = dir, RedirectStandardOutput = redirect });
 			started.Add(p);
 			return p;
 		}
 
+		// An xmessage window; it is there once xlsclients shows its command, which holds its text.
 		private Process Window(string title)
 		{
-			Process window = Start("xmessage", "-title \"" + title + "\" kiru-test");
-			for (int i = 0; i < 100; i++)
-			{
-				Process find = Start("xwininfo", "-name \"" + title + "\"");
-				find.WaitForExit();
-				if (find.ExitCode == 0)
-					break;
+			string text = Guid.NewGuid().ToString("N");
+			Process window = Start("xmessage", "-title \"" + title + "\" " + text);
+			for (int i = 0; i < 100 && !Start("xlsclients", "-l", true).StandardOutput.ReadToEnd().Contains(text); i++)
 				Thread.Sleep(100);
-			}
 			return window;
 		}
 
@@ -91,7 +87,7 @@ namespace kiru.Tests
 		[Fact]
 		public void OldList_ClosesEveryWindowTitledExactly_AndLeavesProcesses()
 		{
-			string title = "kiru-test " + tag;
+			string title = "kiru-test 殺す " + tag;
 			Process first = Window(title), second = Window(title), longer = Window(title + " more");
 			Process sleeper = Sleeper("ks" + tag);
 
