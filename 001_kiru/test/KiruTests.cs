@@ -87,7 +87,7 @@ namespace kiru.Tests
 		[Fact]
 		public void OldList_ClosesEveryWindowTitledExactly_AndLeavesProcesses()
 		{
-			string title = "kiru-test 殺す " + tag;
+			string title = "kiru-test " + tag + " 殺すリスト";
 			Process first = Window(title), second = Window(title), longer = Window(title + " more");
 			Process sleeper = Sleeper("ks" + tag);
 
