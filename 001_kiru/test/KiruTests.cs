@@ -30,7 +30,9 @@ namespace kiru.Tests
 
 		private Process Start(string file, string arguments, bool redirect = false)
 		{
-			Process p = Process.Start(new ProcessStartInfo(file, arguments) { UseShellExecute = false, WorkingDirectory = dir, RedirectStandardOutput = redirect });
+			ProcessStartInfo start = new ProcessStartInfo(file, arguments) { UseShellExecute = false, WorkingDirectory = dir, RedirectStandardOutput = redirect };
+			start.EnvironmentVariables["LC_ALL"] = "C.UTF-8"; // xmessage stores a title it can't encode as Latin-1 bytes
+			Process p = Process.Start(start);
 			started.Add(p);
 			return p;
 		}
