@@ -46,7 +46,6 @@ static int window_title(Window w, char *buffer, int size)
 
 	if (size <= 0)
 		return 0;
-	buffer[0] = '\0';
 	if (XGetWindowProperty(display, w, XInternAtom(display, "_NET_WM_NAME", False), 0, 65536, False,
 			XInternAtom(display, "UTF8_STRING", False), &type, &format, &items, &after, &value) == Success
 			&& value && format == 8 && items > 0) {
