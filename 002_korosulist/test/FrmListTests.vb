@@ -11,6 +11,7 @@ Public NotInheritable Class FrmListTests
     Private Const TaskType As String = " プロセス斬り"
     Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "korosulist-test-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly tag As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+    Private ReadOnly title As String = "korosulist-test " & tag
     Private ReadOnly startDir As String = Environment.CurrentDirectory
     Private ReadOnly started As New List(Of Process)
     Private ReadOnly answers As New Queue(Of Action(Of Form))
@@ -152,7 +153,6 @@ Public NotInheritable Class FrmListTests
 
     <Fact>
     Public Sub Start_ShowsTheMenuVersionSavedListAndSize_AndFillsBothTabs()
-        Dim title = "korosulist-test " & tag
         Window(title)
         Sleeper("kl" & tag)
         SaveList({"t1", "t2"}, {"p1"})
@@ -291,7 +291,6 @@ Public NotInheritable Class FrmListTests
 
     <Fact>
     Public Sub DoubleClick_AddsTheCandidateOfEachTab_Once()
-        Dim title = "korosulist-test " & tag
         Window(title)
         Sleeper("kl" & tag)
         OnForm(Sub(form)
@@ -308,7 +307,6 @@ Public NotInheritable Class FrmListTests
 
     <Fact>
     Public Sub Reload_ListsAWindowOpenedAfterTheStart_AndKeepsTheList()
-        Dim title = "korosulist-test " & tag
         SaveList({"a"}, {})
         OnForm(Sub(form)
                    Assert.DoesNotContain(title, form.lstProcessList.Items.Cast(Of String))
@@ -322,7 +320,7 @@ Public NotInheritable Class FrmListTests
     <Fact>
     Public Sub Test_SavesTheList_AndKiruClosesTheWindowAndKillsTheProcess()
         CopyPrograms()
-        Dim target = Window("korosulist-test " & tag)
+        Dim target = Window(title)
         Dim other = Window("korosulist-test other")
         Dim task = Sleeper("kl" & tag)
         OnForm(Sub(form)
