@@ -66,6 +66,8 @@ Public Class frmList
         '文字を描画する
         e.Graphics.DrawString(strText, _
             objFont, brush, e.Bounds.X, e.Bounds.Y + yText)
+        objFont.Dispose()
+        brush.Dispose()
         'フォーカスを表すための四角を描く
         e.DrawFocusRectangle()
     End Sub
@@ -105,6 +107,8 @@ Public Class frmList
         '文字を描画する
         e.Graphics.DrawString(strText, _
             objFont, brush, e.Bounds.X, e.Bounds.Y + yText)
+        objFont.Dispose()
+        brush.Dispose()
         'フォーカスを表すための四角を描く
         e.DrawFocusRectangle()
     End Sub
