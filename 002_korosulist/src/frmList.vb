@@ -349,6 +349,11 @@ Public Class frmList
                 ProcessChnLayer(frmSmall.txtLayerName.Text, strTextSelected, CInt(varSelected))
                 lstProcessList.Refresh()
             Else
+                If chkTaskExisting(frmSmall.txtLayerName.Text) = False Then
+                    MsgBox("そのIDは既存です" & Chr(13) & Chr(10) & _
+                           "変更は取り消されました", vbOKOnly)
+                    Exit Sub
+                End If
                 ' Switching an entry to the other type removes it from the title list and then
                 ' inserts it into the process list.
                 ProcessDelLayer(CInt(varSelected))
@@ -391,6 +396,11 @@ Public Class frmList
                 TaskChnLayer(frmSmall.txtLayerName.Text, strTextSelected, CInt(varSelected))
                 lstTaskList.Refresh()
             Else
+                If chkProcessExisting(frmSmall.txtLayerName.Text) = False Then
+                    MsgBox("そのIDは既存です" & Chr(13) & Chr(10) & _
+                           "変更は取り消されました", vbOKOnly)
+                    Exit Sub
+                End If
                 TaskDelLayer(CInt(varSelected))
                 ProcessAddLayer(frmSmall.txtLayerName.Text, lstTaskSearchList.SelectedIndex)
                 lstProcessList.Refresh()
