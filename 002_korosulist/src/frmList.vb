@@ -402,7 +402,7 @@ Public Class frmList
                     Exit Sub
                 End If
                 TaskDelLayer(CInt(varSelected))
-                ProcessAddLayer(frmSmall.txtLayerName.Text, lstTaskSearchList.SelectedIndex)
+                ProcessAddLayer(frmSmall.txtLayerName.Text, lstProcessSearchList.SelectedIndex)
                 lstProcessList.Refresh()
                 lstTaskList.Refresh()
             End If
