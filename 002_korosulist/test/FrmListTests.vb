@@ -347,6 +347,7 @@ Public NotInheritable Class FrmListTests
     <InlineData("CloseButton")>
     <InlineData("mnuMenuEnd")>
     Public Sub Close_SavesBothListsAndTheSizeAsVersion2(way As String)
+        File.WriteAllText("list.xml", "<Settings>") ' unreadable: the start reads an empty list, and the close replaces it
         OnForm(Sub(form)
                    form.ProcessAddLayer("a", -1)
                    form.TaskAddLayer("b", -1)

@@ -38,16 +38,20 @@ namespace WindowCloser
 			XmlSerializer serializer = new XmlSerializer(typeof(Settings));
 
 			functionReturnValue = new Settings();
+			FileStream binReader = null;
 
 			try
 			{
-				FileStream binReader = new FileStream("list.xml", FileMode.Open);
+				binReader = new FileStream("list.xml", FileMode.Open);
 				XmlReader xmlReader = XmlReader.Create(binReader, new XmlReaderSettings { DtdProcessing = DtdProcessing.Prohibit, XmlResolver = null });
 				functionReturnValue = (Settings)serializer.Deserialize(xmlReader);
 				binReader.Close();
 			}
 			catch (Exception ex)
 			{
+				// An unreadable list is closed here too, so that SettingWrite can replace it.
+				if (binReader != null)
+					binReader.Close();
 				ProjectData.SetProjectError(ex);
 				ProjectData.ClearProjectError();
 			}
