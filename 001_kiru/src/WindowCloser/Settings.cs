@@ -45,15 +45,17 @@ namespace WindowCloser
 				binReader = new FileStream("list.xml", FileMode.Open);
 				XmlReader xmlReader = XmlReader.Create(binReader, new XmlReaderSettings { DtdProcessing = DtdProcessing.Prohibit, XmlResolver = null });
 				functionReturnValue = (Settings)serializer.Deserialize(xmlReader);
-				binReader.Close();
 			}
 			catch (Exception ex)
 			{
-				// An unreadable list is closed here too, so that SettingWrite can replace it.
-				if (binReader != null)
-					binReader.Close();
 				ProjectData.SetProjectError(ex);
 				ProjectData.ClearProjectError();
+			}
+			finally
+			{
+				// Closed even when the list is unreadable, so that SettingWrite can replace it.
+				if (binReader != null)
+					binReader.Close();
 			}
 
 			return functionReturnValue;
