@@ -3,13 +3,11 @@ using System.Collections;
 using System.ComponentModel;
 using System.Diagnostics;
 using System.Drawing;
-using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
 using System.Text;
 using System.Text.RegularExpressions;
 using System.Windows.Forms;
 using kiru.My;
-using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 namespace WindowCloser
 {
@@ -60,7 +58,7 @@ namespace WindowCloser
 
 		public MainForm()
 		{
-			Load += new System.EventHandler(WinClosure_Load);
+			Load += new System.EventHandler(MainForm_Load);
 			WindowListName = new ArrayList();
 			WindowListhWnd = new ArrayList();
 			//This call is required by the Windows Form Designer.
@@ -90,51 +88,46 @@ namespace WindowCloser
 
 			if (GetWindowText(hWnd, Buffer, 4096) != 0)
 			{
-				kiru.My.MyProject.Forms.MainForm.WindowListName.Add((object)Buffer.ToString());
-				kiru.My.MyProject.Forms.MainForm.WindowListhWnd.Add((object)hWnd);
+				MyProject.Forms.MainForm.WindowListName.Add(Buffer.ToString());
+				MyProject.Forms.MainForm.WindowListhWnd.Add(hWnd);
 			}
 			return -1;
 		}
-		private void CloseWindow(object strWinName)
+		private void CloseWindow(string strWindowName)
 		{
 			IntPtr hWndChild;
 			string strClassName = null;
-			string strWindowName = Conversions.ToString(strWinName);
 
 			hWndChild = FindWindow(strClassName, strWindowName);
-			if (hWndChild == (IntPtr)0)
+			if (hWndChild == IntPtr.Zero)
 				return;
 
-			PostMessage(hWndChild, (IntPtr)0x10, (IntPtr)0, (IntPtr)0);
-			CloseWindow(RuntimeHelpers.GetObjectValue(strWinName));
+			PostMessage(hWndChild, (IntPtr)0x10, IntPtr.Zero, IntPtr.Zero);
+			CloseWindow(strWindowName);
 		}
 
-		private void WinClosure_Load(object sender, EventArgs e)
+		private void MainForm_Load(object sender, EventArgs e)
 		{
 			Settings objSettings = new Settings();
-			Settings objTemp = objSettings.SettingRead();
-			SearchProcessListName = objTemp.TitleNameList;
-			SearchTaskListName = objTemp.ProcessNameList;
+			Settings objList = objSettings.SettingRead();
+			SearchProcessListName = objList.TitleNameList;
+			SearchTaskListName = objList.ProcessNameList;
 
 			EnumWindows(EnumerateWindows, 0);
 
-			if (objTemp.ListVersion == 1)
+			if (objList.ListVersion == 1)
 			{
-				var _with1 = SearchProcessListName;
-
-				for (int i = 0; i < _with1.Length; i++)
+				foreach (string strTitle in SearchProcessListName)
 				{
-					string str = _with1[i];
-					CloseWindow(str);
+					CloseWindow(strTitle);
 				}
 			}
 			else
 			{
-				int i;
-				for (i = 0; i <= WindowListName.Count - 1; i++)
+				for (int i = 0; i <= WindowListName.Count - 1; i++)
 				{
-					if (FindProcessNames(Conversions.ToString(WindowListName[i])))
-						PostMessage(WindowListhWnd[i] == null ? IntPtr.Zero : (IntPtr)WindowListhWnd[i], (IntPtr)0x10, (IntPtr)0, (IntPtr)0);
+					if (FindProcessNames((string)WindowListName[i]))
+						PostMessage((IntPtr)WindowListhWnd[i], (IntPtr)0x10, IntPtr.Zero, IntPtr.Zero);
 				}
 
 				Process[] objProcesses = Process.GetProcesses();
@@ -145,10 +138,9 @@ namespace WindowCloser
 						if (FindTaskNames(objProcess.ProcessName))
 							TaskKill(objProcess.Id);
 					}
-					catch (Exception ex)
+					catch (Exception)
 					{
-						ProjectData.SetProjectError(ex);
-						ProjectData.ClearProjectError();
+						// A process that has already ended, or may not be killed, is passed over.
 					}
 				}
 			}
@@ -158,52 +150,38 @@ namespace WindowCloser
 
 		private bool FindProcessNames(string strProcessName)
 		{
-			bool functionReturnValue;
-			functionReturnValue = false;
-
 			foreach (string strSearch in SearchProcessListName)
 			{
 				try
 				{
 					if (Regex.IsMatch(strProcessName, strSearch))
-					{
-						functionReturnValue = true;
-						break;
-					}
+						return true;
 				}
-				catch (Exception ex)
+				catch (Exception)
 				{
-					ProjectData.SetProjectError(ex);
-					ProjectData.ClearProjectError();
+					// An entry that is not a valid pattern matches nothing.
 				}
 			}
 
-			return functionReturnValue;
+			return false;
 		}
 
 		private bool FindTaskNames(string strTaskName)
 		{
-			bool functionReturnValue;
-			functionReturnValue = false;
-
 			foreach (string strSearch in SearchTaskListName)
 			{
 				try
 				{
 					if (Regex.IsMatch(strTaskName, strSearch))
-					{
-						functionReturnValue = true;
-						break;
-					}
+						return true;
 				}
-				catch (Exception ex)
+				catch (Exception)
 				{
-					ProjectData.SetProjectError(ex);
-					ProjectData.ClearProjectError();
+					// An entry that is not a valid pattern matches nothing.
 				}
 			}
 
-			return functionReturnValue;
+			return false;
 		}
 
 		private void TaskKill(int intProcessID)

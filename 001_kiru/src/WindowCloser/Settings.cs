@@ -1,9 +1,7 @@
 using System;
 using System.IO;
-using System.Runtime.CompilerServices;
 using System.Xml;
 using System.Xml.Serialization;
-using Microsoft.VisualBasic.CompilerServices;
 namespace WindowCloser
 {
 	public class Settings
@@ -33,23 +31,20 @@ namespace WindowCloser
 
 		public Settings SettingRead()
 		{
-			Settings functionReturnValue;
-
 			XmlSerializer serializer = new XmlSerializer(typeof(Settings));
 
-			functionReturnValue = new Settings();
+			Settings settings = new Settings();
 			FileStream binReader = null;
 
 			try
 			{
 				binReader = new FileStream("list.xml", FileMode.Open);
 				XmlReader xmlReader = XmlReader.Create(binReader, new XmlReaderSettings { DtdProcessing = DtdProcessing.Prohibit, XmlResolver = null });
-				functionReturnValue = (Settings)serializer.Deserialize(xmlReader);
+				settings = (Settings)serializer.Deserialize(xmlReader);
 			}
-			catch (Exception ex)
+			catch (Exception)
 			{
-				ProjectData.SetProjectError(ex);
-				ProjectData.ClearProjectError();
+				// A missing or unreadable list.xml leaves the defaults.
 			}
 			finally
 			{
@@ -58,7 +53,7 @@ namespace WindowCloser
 					binReader.Close();
 			}
 
-			return functionReturnValue;
+			return settings;
         }
 	}
 }
