@@ -83,7 +83,7 @@ namespace kiru.My
                 [global::System.Diagnostics.DebuggerNonUserCode]
                 set
                 {
-                    if ((object)value == (object)this.MainFormInstance)
+                    if (value == this.MainFormInstance)
                     {
                         return;
                     }
@@ -98,17 +98,11 @@ namespace kiru.My
             [global::System.Diagnostics.DebuggerHidden]
             private static T Create__Instance__<T>(T Instance) where T : global::System.Windows.Forms.Form, new()
             {
-                bool SetProjectError(global::System.Exception exception)
-                {
-                    global::Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError((global::System.Exception)exception);
-                    return true;
-                }
-
-                if ((object)Instance == null || Instance.IsDisposed)
+                if (Instance == null || Instance.IsDisposed)
                 {
                     if (MyForms.m_FormBeingCreated != null)
                     {
-                        if (MyForms.m_FormBeingCreated.ContainsKey((object)typeof(T)))
+                        if (MyForms.m_FormBeingCreated.ContainsKey(typeof(T)))
                         {
                             throw new global::System.InvalidOperationException(global::Microsoft.VisualBasic.CompilerServices.Utils.GetResourceString("WinForms_RecursiveFormCreate"));
                         }
@@ -117,26 +111,25 @@ namespace kiru.My
                     {
                         MyForms.m_FormBeingCreated = new global::System.Collections.Hashtable();
                     }
-                    MyForms.m_FormBeingCreated.Add((object)typeof(T), (object)null);
+                    MyForms.m_FormBeingCreated.Add(typeof(T), null);
                     try
                     {
-                        string text;
                         try
                         {
                             return global::System.Activator.CreateInstance<T>();
                         }
-                        catch (global::System.Reflection.TargetInvocationException exception2) when (SetProjectError((global::System.Exception)exception2) && exception2.InnerException != null)
+                        catch (global::System.Reflection.TargetInvocationException exception) when (exception.InnerException != null)
                         {
-                            text = global::Microsoft.VisualBasic.CompilerServices.Utils.GetResourceString("WinForms_SeeInnerException", new string[1]
+                            string text = global::Microsoft.VisualBasic.CompilerServices.Utils.GetResourceString("WinForms_SeeInnerException", new string[1]
                             {
-                                exception2.InnerException.Message
+                                exception.InnerException.Message
                             });
-                            throw new global::System.InvalidOperationException(text, (global::System.Exception)exception2.InnerException);
+                            throw new global::System.InvalidOperationException(text, exception.InnerException);
                         }
                     }
                     finally
                     {
-                        MyForms.m_FormBeingCreated.Remove((object)typeof(T));
+                        MyForms.m_FormBeingCreated.Remove(typeof(T));
                     }
                 }
                 return Instance;
@@ -146,8 +139,7 @@ namespace kiru.My
             private void Dispose__Instance__<T>(ref T instance) where T : global::System.Windows.Forms.Form
             {
                 instance.Dispose();
-                T obj = default(T);
-                instance = obj;
+                instance = default(T);
             }
 
 
@@ -160,7 +152,7 @@ namespace kiru.My
             [global::System.ComponentModel.EditorBrowsable(global::System.ComponentModel.EditorBrowsableState.Never)]
             public override bool Equals(object o)
             {
-                return base.Equals(global::System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(o));
+                return base.Equals(o);
             }
 
             [global::System.ComponentModel.EditorBrowsable(global::System.ComponentModel.EditorBrowsableState.Never)]
@@ -189,7 +181,7 @@ namespace kiru.My
             [global::System.Diagnostics.DebuggerHidden]
             public override bool Equals(object o)
             {
-                return base.Equals(global::System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(o));
+                return base.Equals(o);
             }
 
             [global::System.ComponentModel.EditorBrowsable(global::System.ComponentModel.EditorBrowsableState.Never)]
@@ -217,7 +209,7 @@ namespace kiru.My
             [global::System.Diagnostics.DebuggerHidden]
             private static T Create__Instance__<T>(T instance) where T : new()
             {
-                if ((object)instance == null)
+                if (instance == null)
                 {
                     return global::System.Activator.CreateInstance<T>();
                 }
@@ -227,8 +219,7 @@ namespace kiru.My
             [global::System.Diagnostics.DebuggerHidden]
             private void Dispose__Instance__<T>(ref T instance)
             {
-                T obj = default(T);
-                instance = obj;
+                instance = default(T);
             }
 
             [global::System.ComponentModel.EditorBrowsable(global::System.ComponentModel.EditorBrowsableState.Never)]
@@ -250,11 +241,11 @@ namespace kiru.My
                 [global::System.Diagnostics.DebuggerHidden]
                 get
                 {
-                    if ((object)ThreadSafeObjectProvider<T>.m_ThreadStaticValue == null)
+                    if (m_ThreadStaticValue == null)
                     {
-                        ThreadSafeObjectProvider<T>.m_ThreadStaticValue = global::System.Activator.CreateInstance<T>();
+                        m_ThreadStaticValue = global::System.Activator.CreateInstance<T>();
                     }
-                    return ThreadSafeObjectProvider<T>.m_ThreadStaticValue;
+                    return m_ThreadStaticValue;
                 }
             }
             [global::System.Diagnostics.DebuggerHidden]
