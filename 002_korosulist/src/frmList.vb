@@ -132,7 +132,7 @@ Public Class frmList
     ''' Saving on Disposed covers every way the form closes: the menu, the button and the window's
     ''' close box.
     ''' </summary>
-    Private Sub Form1_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub frmList_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         '終了前の処理
         SettingSave()
     End Sub
@@ -326,7 +326,7 @@ Public Class frmList
             strTextSelected = CType(lstProcessSearchList.Items(lstProcessSearchList.SelectedIndex), String)
 
             '現在の選択を持っていく
-            frmSmall.txtLayerName.Text = CType(lstProcessSearchList.Items(CType(varSelected, Integer)), String)
+            frmSmall.txtLayerName.Text = CType(lstProcessSearchList.Items(varSelected), String)
             frmSmall.radProcess.Checked = True
 
             frmSmall.ShowDialog()
@@ -346,7 +346,7 @@ Public Class frmList
                            "変更は取り消されました", vbOKOnly)
                     Exit Sub
                 End If
-                ProcessChnLayer(frmSmall.txtLayerName.Text, strTextSelected, CInt(varSelected))
+                ProcessChnLayer(frmSmall.txtLayerName.Text, strTextSelected, varSelected)
                 lstProcessList.Refresh()
             Else
                 If chkTaskExisting(frmSmall.txtLayerName.Text) = False Then
@@ -356,7 +356,7 @@ Public Class frmList
                 End If
                 ' Switching an entry to the other type removes it from the title list and then
                 ' inserts it into the process list.
-                ProcessDelLayer(CInt(varSelected))
+                ProcessDelLayer(varSelected)
                 TaskAddLayer(frmSmall.txtLayerName.Text, lstTaskSearchList.SelectedIndex)
                 lstProcessList.Refresh()
                 lstTaskList.Refresh()
@@ -372,7 +372,7 @@ Public Class frmList
             strTextSelected = CType(lstTaskSearchList.Items(lstTaskSearchList.SelectedIndex), String)
 
             '現在の選択を持っていく
-            frmSmall.txtLayerName.Text = CType(lstTaskSearchList.Items(CType(varSelected, Integer)), String)
+            frmSmall.txtLayerName.Text = CType(lstTaskSearchList.Items(varSelected), String)
             frmSmall.radTask.Checked = True
 
             frmSmall.ShowDialog()
@@ -393,7 +393,7 @@ Public Class frmList
                            "変更は取り消されました", vbOKOnly)
                     Exit Sub
                 End If
-                TaskChnLayer(frmSmall.txtLayerName.Text, strTextSelected, CInt(varSelected))
+                TaskChnLayer(frmSmall.txtLayerName.Text, strTextSelected, varSelected)
                 lstTaskList.Refresh()
             Else
                 If chkProcessExisting(frmSmall.txtLayerName.Text) = False Then
@@ -401,7 +401,7 @@ Public Class frmList
                            "変更は取り消されました", vbOKOnly)
                     Exit Sub
                 End If
-                TaskDelLayer(CInt(varSelected))
+                TaskDelLayer(varSelected)
                 ProcessAddLayer(frmSmall.txtLayerName.Text, lstProcessSearchList.SelectedIndex)
                 lstProcessList.Refresh()
                 lstTaskList.Refresh()
@@ -458,7 +458,7 @@ Public Class frmList
 
             '0番目を選択させる
             If lstProcessSearchList.Items.Count <> 0 Then
-                lstProcessSearchList.SelectedIndex = CInt(0)
+                lstProcessSearchList.SelectedIndex = 0
             End If
             lstProcessList.Refresh()
         Else
@@ -471,14 +471,14 @@ Public Class frmList
             End If
             '0番目を選択させる
             If lstTaskSearchList.Items.Count <> 0 Then
-                lstTaskSearchList.SelectedIndex = CInt(0)
+                lstTaskSearchList.SelectedIndex = 0
             End If
             lstTaskList.Refresh()
         End If
         grdRefresh()
     End Sub
     Public Sub ProcessDelLayer(ByVal intSelected As Integer)
-        lstProcessSearchList.Items.RemoveAt(CInt(intSelected))
+        lstProcessSearchList.Items.RemoveAt(intSelected)
     End Sub
     Public Sub TaskAddLayer(ByVal strName As String, ByVal intLocation As Integer)
         If intLocation = -1 Then intLocation = 0
@@ -492,7 +492,7 @@ Public Class frmList
         lstTaskSearchList.SelectedIndex = intSelected
     End Sub
     Public Sub TaskDelLayer(ByVal intSelected As Integer)
-        lstTaskSearchList.Items.RemoveAt(CInt(intSelected))
+        lstTaskSearchList.Items.RemoveAt(intSelected)
     End Sub
     ''' <summary>
     ''' The result is inverted: True means the name is not yet in the list, and False means it is a
@@ -537,7 +537,6 @@ Public Class frmList
     ''' skipped, not treated as a match.
     ''' </summary>
     Private Function FindProcessNames(ByVal strProcessName As String) As Boolean
-        Dim intCount As Integer = 0
         FindProcessNames = False
         For Each SearchName As Object In lstProcessSearchList.Items
             Try
@@ -545,13 +544,11 @@ Public Class frmList
                     FindProcessNames = True
                     Exit For
                 End If
-                intCount += 1
             Catch ex As Exception
             End Try
         Next
     End Function
     Private Function FindTaskNames(ByVal strTaskName As String) As Boolean
-        Dim intCount As Integer = 0
         FindTaskNames = False
         For Each SearchName As Object In lstTaskSearchList.Items
             Try
@@ -559,7 +556,6 @@ Public Class frmList
                     FindTaskNames = True
                     Exit For
                 End If
-                intCount += 1
             Catch ex As Exception
 
             End Try
@@ -640,13 +636,13 @@ Public Class frmList
     ''' Returns the index of the first exact match. When nothing matches it returns 0, which looks
     ''' the same as a match on the first item.
     ''' </summary>
-    Private Function SetListBox(ByVal cboObject As ListBox, ByVal strID As String) As Integer
+    Private Function SetListBox(ByVal lstObject As ListBox, ByVal strID As String) As Integer
 
         Dim intCount As Integer = 0
         Dim objItem As Object
         Dim boolExisting As Boolean = False
 
-        For Each objItem In cboObject.Items
+        For Each objItem In lstObject.Items
             If objItem = strID Then
                 boolExisting = True
                 Exit For
